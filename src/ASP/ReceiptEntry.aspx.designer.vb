@@ -523,7 +523,7 @@ Partial Public Class ip_receiptentry_aspx
         UpdatePanelTop = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control9))
         panel.ID = "UpdatePanelTop"
-        DirectCast(panel, IAttributeAccessor).SetAttribute("style", "width: 100%;height: 100%; box-sizing:border-box;")
+        If TypeOf panel Is IAttributeAccessor Then DirectCast(panel, IAttributeAccessor).SetAttribute("style", "width: 100%;height: 100%; box-sizing:border-box;")
         __BuildControl__control21(panel.Triggers)
         result = panel
         Return result

@@ -13,132 +13,6 @@ Partial Public Class ip_receiptentry_aspx
 
     Private Shared __fileDependencies As Object
 
-    '''<summary>
-    '''UpdatePanelFooter control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents UpdatePanelFooter As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''SaveBtnsvr control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents SaveBtnsvr As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''DeleteBtnSvr control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents DeleteBtnSvr As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''SearchBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents SearchBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''SaveBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents SaveBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''DeleteBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents DeleteBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''CloseBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents CloseBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''PrintBtn control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents PrintBtn As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btnClose control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents btnClose As Global.System.Web.UI.HtmlControls.HtmlInputSubmit
-
-    '''<summary>
-    '''updatepanel5 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents updatepanel5 As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''lblCanctext control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents lblCanctext As Global.System.Web.UI.WebControls.Label
-
-    '''<summary>
-    '''txtCancelRemarks control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents txtCancelRemarks As Global.System.Web.UI.HtmlControls.HtmlTextArea
-
-    '''<summary>
-    '''Hidden1 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents Hidden1 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
-
-    '''<summary>
-    '''form1 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents form1 As Global.System.Web.UI.HtmlControls.HtmlForm
-
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control79(ByVal __ctrl As Control)
         Dim ctlCashRcptTxt As HtmlInputText
@@ -457,7 +331,7 @@ Partial Public Class ip_receiptentry_aspx
         updatepanel5 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control82))
         panel.ID = "updatepanel5"
-        CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%;height:100%;box-sizing: border-box;")
+        If TypeOf panel Is IAttributeAccessor Then CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%;height:100%;box-sizing: border-box;")
         __BuildControl__control83(panel.Triggers)
         result = panel
         Return result

@@ -8,6 +8,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Partial Public Class ip_receiptentry_aspx
         Inherits Global.IP_ReceiptEntry
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These fields are shared across all requests in the AppDomain. The instance that finds
