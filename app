@@ -31,7 +31,7 @@ start() {
     echo $! > $RUN/mono.pid
     nginx -c $RUN/nginx.conf
     for i in $(seq 60); do
-        curl -s -o /dev/null http://127.0.0.1:$PORT/IP/ErrorForm.aspx && break
+        curl -sf -o /dev/null http://127.0.0.1:$PORT/IP/ErrorForm.aspx && break
         sleep 1
     done
     echo "Sign in: http://127.0.0.1:$PORT/stubs/SignIn.aspx?UserCode=U001&UserName=Cashier&HoCode=H01&IpCounter=C01"
