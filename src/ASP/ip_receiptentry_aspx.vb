@@ -595,6 +595,8 @@ Namespace ASP
             parser.AddParsedSubObject(cashItem)
             creditItem = __BuildControl__control12()
             parser.AddParsedSubObject(creditItem)
+            ' The advance ("A") the page script, the advance list and the code-behind's refund path use.
+            parser.AddParsedSubObject(New ListItem("Advance", "A"))
             result = ctrl
             Return result
         End Function
