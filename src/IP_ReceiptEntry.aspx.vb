@@ -52,6 +52,9 @@ Partial Class IP_ReceiptEntry
                 'For PB Collection NoteOnDpt
                 If Not IsNothing(Request("callingfrom")) AndAlso Request("callingfrom") = "PBCollection" Then
                     If Not IsNothing(Request("cncode")) And Not IsNothing(Request("mhcode")) And Not IsNothing(Request("dmno")) And Not IsNothing(Request("type")) Then
+                        If Not New UserProfileDAL().GetUserRightsByUniqueid(Session("UserCode"), "IP", "RECEIPTENTRY", Request("mhcode").ToString).Add OrElse obj.GEN_RECEIPT_NO(Request("cncode").ToString) Is Nothing Then
+                            Throw New Exception("PBCollection no receipt rights at hospital mhcode or no counter cncode")
+                        End If
 
                         BillTxt.Text = Request("dmno").ToString
                         TypeSelect.Value = Request("type").ToString
@@ -156,6 +159,7 @@ Partial Class IP_ReceiptEntry
 
             EditDelRights()
         Catch ex As Exception
+            _genFun.RunScript(Me, "ShowError1('Warning','Please Try Again');", False)
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
@@ -334,7 +338,7 @@ Partial Class IP_ReceiptEntry
                     Dim sarr As String = Select2BankPayment.Value.ToString
                     Dim cArr() As Char = {","}
                     Dim spdata() As String = sarr.Split(cArr)
-                    If spdata.Length > 0 Then
+                    If spdata.Length > 1 Then
                         If spdata(0) = "B" Then
                             dto.IRC_BANKTRANSTYPE = "B"
                             dto.BP_CODE = spdata(1)
@@ -408,8 +412,8 @@ Partial Class IP_ReceiptEntry
                     Dim cArr() As Char = {","}
                     Dim spdata() As String = sarr.Split(cArr)
                     Dim bankcode As String = spdata(0)
-                    Dim machcode As String = spdata(1)
-                    If spdata.Length > 0 Then
+                    Dim machcode As String = If(spdata.Length > 1, spdata(1), Nothing)
+                    If spdata.Length > 1 Then
                         dto.IRC_HOSBKCCODE = spdata(0)
                         dto.SW_CODE = spdata(1)
 
@@ -1216,6 +1220,7 @@ Partial Class IP_ReceiptEntry
                         reset()
                         deltrack()
                         ScriptManager.RegisterClientScriptBlock(Page, Page.GetType(), "getscript22", "reload();", True)
+                        Exit Sub
                     End If
 
                     ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), "getscript", "setPageNation();", True)
@@ -1335,6 +1340,12 @@ Partial Class IP_ReceiptEntry
 
     Protected Sub DeleteBtnSvr_Click(sender As Object, e As EventArgs) Handles DeleteBtnSvr.Click
         Dim Delcashtyp As String
+        If Not New UserProfileDAL().GetUserRightsByUniqueid(Session("UserCode"), "IP", "RECEIPTENTRY", Session("HoCode")).Delete Then
+            _genFun.RunScript(Me, "ShowError1('Warning','No rights to delete');", False)
+            ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), "getscript1", "ToDisable()", True)
+            ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), "getscript", "setPageNation();", True)
+            Exit Sub
+        End If
         Dim dt1 As DateTime
         _genFun.ConvertToDate(hidIRDDATE.Value, dt1, "dd/MM/yyyy hh:mm:ss tt")
 

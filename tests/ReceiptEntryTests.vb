@@ -115,6 +115,9 @@ Public Class ReceiptEntryTests
         Assert.Equal("000009", b("RcptTxt"))
         Fetch(b, bill)
         Assert.Equal({500D, 500D}, {b.Amount("RcvdAmntTxt"), b.Amount("BlncTxt")})
+        b("SelectSwipMachine") = "" : b("BankSelect") = "BK2"
+        Pay(b, card:=100)
+        Assert.EndsWith("|100.00 BK2", Receipts(bill, "concat_ws(' ',irn_card,irc_hosbkccode,sw_code)"))
     End Sub
 
     <Fact>
@@ -122,9 +125,9 @@ Public Class ReceiptEntryTests
         Dim advance = NewBill(700, isAdvance:=True), b = Fetch(Browser.SignIn(NewPlace()), advance, "A")
         Assert.Equal({advance.PtNo, advance.Name}, {b("PatientTxt"), b("PTNameTxt")})
         Assert.Equal({700D, 700D, 700D}, {"BillamntTxt", "BlncTxt", "CashRcptTxt2"}.Select(AddressOf b.Amount))
-        b("CashRcptTxt2") = "700.00"
+        b("CashRcptTxt2") = "400.00" : b("ChkAmnt2Txt") = "300.00" : b("Chk2Txt") = "778899" : b("BankSelect") = "BK1"
         Assert.Contains("ShowPrintDialog", Pay(b).Scripts)
-        Assert.Equal("A 0.00 700.00", Receipts(advance, "concat_ws(' ',dmc_type,irn_amount,irn_balance)"))
+        Assert.Equal("A 0.00 400.00 300.00 778899", Receipts(advance, "concat_ws(' ',dmc_type,irn_amount,irn_balance,irn_refcheq,irc_refchqno)"))
         Assert.Equal(0D, Fetch(b, advance, "A").Amount("BlncTxt"))
     End Sub
 
@@ -194,10 +197,15 @@ Public Class ReceiptEntryTests
     End Sub
 
     <Fact>
-    Sub CancelRefusedWithCreditNote()
+    Sub CancelRefusedWithoutDeleteRightOrWithCreditNote()
         Dim bill As Bill = Nothing, b = OpenReceipt(Paid(bill), bill)
-        Scalar("INSERT INTO ipcreditnote VALUES (@p0,@p1,100)", "CN" & bill.No, bill.Slno)
+        Dim rights = "UPDATE muserrights SET urb_delete=@p1 WHERE mh_code=(SELECT ipc_mhcode FROM ipreceipt WHERE dmc_slno=@p0)"
+        Scalar(rights, bill.Slno, False)
         b("hidReason") = "Wrong"
+        b.Click("DeleteBtnSvr", "updatepanel5")
+        Assert.Equal("", Receipts(bill, "irc_cancel"))
+        Scalar(rights, bill.Slno, True)
+        Scalar("INSERT INTO ipcreditnote VALUES (@p0,@p1,100)", "CN" & bill.No, bill.Slno)
         Assert.Contains("Credit Note given", b.Click("DeleteBtnSvr", "updatepanel5").Scripts)
         Assert.Equal("", Receipts(bill, "irc_cancel"))
     End Sub
@@ -247,6 +255,11 @@ Public Class ReceiptEntryTests
         Assert.Contains("disabled", b.Tag("BillTxt"))
         Pay(b, cash:=1000)
         Assert.Equal($"000021 {other} {other}", Receipts(bill, "concat_ws(' ',ir_no,cn_code,ipc_mhcode)"))
+        Dim mine = NewPlace(), barred = NewPlace(), owed = NewBill(1000)
+        Scalar("DELETE FROM muserrights WHERE mh_code=@p0", barred)
+        Dim c = Browser.SignIn(mine, query:=$"?callingfrom=PBCollection&cncode={barred}&mhcode={barred}&dmno={owed.No}&type=C&dmddate={Today}")
+        Pay(Fetch(c.Open(Browser.Page), owed), cash:=1000)
+        Assert.Equal($"{mine} {mine}", Receipts(owed, "concat_ws(' ',cn_code,ipc_mhcode)"))
         Dim marker = NextNo()
         Assert.True(Browser.SignIn(NewPlace(), query:="?callingfrom=PBCollection&dmno=" & marker).Fields.ContainsKey("__VIEWSTATE"))
         Assert.Contains(Directory.GetFiles("/tmp/receipts-run/log"), Function(f) File.ReadAllText(f).Contains("Calling Argument is missing") AndAlso File.ReadAllText(f).Contains(marker))
