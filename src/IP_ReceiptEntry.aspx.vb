@@ -455,7 +455,7 @@ Partial Class IP_ReceiptEntry
 
                 res = obj.SaveIpReceipt(dto)
 
-                If res = CStr("True") Then
+                If res = "True" Then
                     'click here to show print dialog
                     Dim ptreleasereq As String = obj.GetIPPATIENTRELEASEREQcount(hidipno.Value)
                     Dim Getreleasesettings As String = obj.Getipc_dispassissuereq(Session("HoCode").ToString())
@@ -476,7 +476,7 @@ Partial Class IP_ReceiptEntry
 
                     reset()
 
-                ElseIf res = CStr("False") Then
+                ElseIf res = "False" Then
                     _genFun.RunScript(Me, "ShowError1('Warning','Please Try Again');$('#SaveBtn').removeAttr('disabled');", False)
                 Else
 

@@ -120,12 +120,10 @@ Partial Public Class ip_receiptentry_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control81() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As AsyncPostBackTrigger = New AsyncPostBackTrigger()
         trigger.ControlID = "SaveBtnsvr"
         trigger.EventName = "click"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
@@ -136,19 +134,16 @@ Partial Public Class ip_receiptentry_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlUpdatePanelFooter() As UpdatePanel
-        Dim result As UpdatePanel
         Dim panel As UpdatePanel = New UpdatePanel()
         UpdatePanelFooter = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control79))
         panel.ID = "UpdatePanelFooter"
         __BuildControl__control80(panel.Triggers)
-        result = panel
-        Return result
+        Return panel
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlSaveBtnsvr() As Button
-        Dim result As Button
         Dim button As Button = New Button()
         SaveBtnsvr = button
         button.TemplateControl = Me
@@ -157,13 +152,11 @@ Partial Public Class ip_receiptentry_aspx
         button.Text = ""
         button.CssClass = "hide"
         button.UseSubmitBehavior = False
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlDeleteBtnSvr() As Button
-        Dim result As Button
         Dim button As Button = New Button()
         DeleteBtnSvr = button
         button.TemplateControl = Me
@@ -172,13 +165,11 @@ Partial Public Class ip_receiptentry_aspx
         button.Text = ""
         button.CssClass = "hide"
         button.UseSubmitBehavior = False
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlSearchBtn() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         SearchBtn = button
         button.TemplateControl = Me
@@ -189,13 +180,11 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("accesskey", "R")
         button.Value = "Search [Alt+R]"
         button.ID = "SearchBtn"
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlSaveBtn() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         SaveBtn = button
         button.TemplateControl = Me
@@ -206,13 +195,11 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("style", "width: 100px;height:32px;margin-top:5px")
         button.Value = "Save [Alt+S]"
         button.ID = "SaveBtn"
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlDeleteBtn() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         DeleteBtn = button
         button.TemplateControl = Me
@@ -222,13 +209,11 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("style", "display: none; width: 100px;height:32px;margin-top:5px")
         button.Value = "Delete [Alt+L]"
         button.ID = "DeleteBtn"
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlCloseBtn() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         CloseBtn = button
         button.TemplateControl = Me
@@ -238,13 +223,11 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("style", "width: 100px; display: none;height:32px;margin-top:5px")
         button.Value = "Clear [Alt+C]"
         button.ID = "CloseBtn"
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlPrintBtn() As HtmlInputButton
-        Dim result As HtmlInputButton
         Dim button As HtmlInputButton = New HtmlInputButton()
         PrintBtn = button
         button.TemplateControl = Me
@@ -254,13 +237,11 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("accesskey", "P")
         button.Value = "Print [Alt+P]"
         button.ID = "PrintBtn"
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlbtnClose() As HtmlInputSubmit
-        Dim result As HtmlInputSubmit
         Dim button As HtmlInputSubmit = New HtmlInputSubmit()
         btnClose = button
         button.TemplateControl = Me
@@ -271,8 +252,7 @@ Partial Public Class ip_receiptentry_aspx
         CType(button, IAttributeAccessor).SetAttribute("class", "NewButton nd")
         button.Value = "Close [Alt+O]"
         CType(button, IAttributeAccessor).SetAttribute("style", "width: 100px; height: 32px;margin-top:5px;")
-        result = button
-        Return result
+        Return button
     End Function
 
     <DebuggerNonUserCode()>
@@ -310,12 +290,10 @@ Partial Public Class ip_receiptentry_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control84() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As AsyncPostBackTrigger = New AsyncPostBackTrigger()
         trigger.ControlID = "DeleteBtnSvr"
         trigger.EventName = "click"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
@@ -326,33 +304,28 @@ Partial Public Class ip_receiptentry_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlupdatepanel5() As UpdatePanel
-        Dim result As UpdatePanel
         Dim panel As UpdatePanel = New UpdatePanel()
         updatepanel5 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control82))
         panel.ID = "updatepanel5"
         If TypeOf panel Is IAttributeAccessor Then CType(panel, IAttributeAccessor).SetAttribute("style", "width:100%;height:100%;box-sizing: border-box;")
         __BuildControl__control83(panel.Triggers)
-        result = panel
-        Return result
+        Return panel
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControllblCanctext() As Label
-        Dim result As Label
         Dim label As Label = New Label()
         lblCanctext = label
         label.ApplyStyleSheetSkin(Me)
         label.ID = "lblCanctext"
         label.Text = "Reason for cancellation :"
         label.Font.Bold = True
-        result = label
-        Return result
+        Return label
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltxtCancelRemarks() As HtmlTextArea
-        Dim result As HtmlTextArea
         Dim textArea As HtmlTextArea = New HtmlTextArea()
         txtCancelRemarks = textArea
         textArea.ID = "txtCancelRemarks"
@@ -361,25 +334,21 @@ Partial Public Class ip_receiptentry_aspx
         textArea.Rows = 10
         CType(textArea, IAttributeAccessor).SetAttribute("maxlength", "250")
         CType(textArea, IAttributeAccessor).SetAttribute("style", "margin: 5px; width: 90%;height:80px;")
-        result = textArea
-        Return result
+        Return textArea
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlHidden1() As HtmlInputHidden
-        Dim result As HtmlInputHidden
         Dim hidden As HtmlInputHidden = New HtmlInputHidden()
         Hidden1 = hidden
         hidden.ID = "Hidden1"
         CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
         hidden.Value = ""
-        result = hidden
-        Return result
+        Return hidden
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlform1() As HtmlForm
-        Dim result As HtmlForm
         Dim form As HtmlForm = New HtmlForm()
         form1 = form
         form.ID = "form1"
@@ -463,8 +432,7 @@ Partial Public Class ip_receiptentry_aspx
         ctlHidden1 = __BuildControlHidden1()
         parser.AddParsedSubObject(ctlHidden1)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        </div>" & vbCrLf & "    "))
-        result = form
-        Return result
+        Return form
     End Function
 
     <DebuggerNonUserCode()>
@@ -493,8 +461,7 @@ Partial Public Class ip_receiptentry_aspx
 
     <DebuggerNonUserCode()>
     Public Overrides Function GetTypeHashCode() As Integer
-        Dim hashCode As Integer = -921090998
-        Return hashCode
+        Return -921090998
     End Function
 
     <DebuggerNonUserCode()>

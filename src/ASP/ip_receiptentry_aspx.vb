@@ -43,75 +43,62 @@ Namespace ASP
         ''' </summary>
         Protected Overrides ReadOnly Property SupportAutoEvents As Boolean
             Get
-                Dim result As Boolean = False
-                Return result
+                Return False
             End Get
         End Property
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control3() As HtmlMeta
-            Dim result As HtmlMeta
             Dim meta As HtmlMeta = New HtmlMeta()
             ' maximum-scale=1.0 and user-scalable=0 stop pinch zoom on mobile browsers that honour
             ' them.
             meta.Content = "width=device-width, initial-scale=1.0, maximum-scale=1.0, user-scalable=0"
             meta.Name = "viewport"
-            result = meta
-            Return result
+            Return meta
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control4() As HtmlTitle
-            Dim result As HtmlTitle
             Dim title As HtmlTitle = New HtmlTitle()
             Dim parser As IParserAccessor = title
             parser.AddParsedSubObject(New LiteralControl("IP Receipt Entry"))
-            result = title
-            Return result
+            Return title
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control5() As HtmlLink
-            Dim result As HtmlLink
             Dim link As HtmlLink = New HtmlLink()
             link.Href = "../CSS/EMRStyle.css"
             CType(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
             CType(link, IAttributeAccessor).SetAttribute("type", "text/css")
-            result = link
-            Return result
+            Return link
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control6() As HtmlLink
-            Dim result As HtmlLink
             Dim link As HtmlLink = New HtmlLink()
             link.Href = "../CSS/EMRPatientRecord.css"
             CType(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
             CType(link, IAttributeAccessor).SetAttribute("type", "text/css")
-            result = link
-            Return result
+            Return link
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control7() As HtmlLink
-            Dim result As HtmlLink
             Dim link As HtmlLink = New HtmlLink()
             link.Href = "../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css"
             CType(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
             CType(link, IAttributeAccessor).SetAttribute("type", "text/css")
-            result = link
-            Return result
+            Return link
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control8() As HtmlLink
-            Dim result As HtmlLink
             Dim link As HtmlLink = New HtmlLink()
             link.Href = "../CSS/jquery-DT-pagination.css"
             CType(link, IAttributeAccessor).SetAttribute("rel", "stylesheet")
             CType(link, IAttributeAccessor).SetAttribute("type", "text/css")
-            result = link
-            Return result
+            Return link
         End Function
 
         ''' <summary>
@@ -122,7 +109,6 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control2() As HtmlHead
-            Dim result As HtmlHead
             Dim head As HtmlHead = New HtmlHead("head")
             Dim meta As HtmlMeta = __BuildControl__control3()
             Dim title As HtmlTitle
@@ -142,8 +128,7 @@ Namespace ASP
             ' With a render delegate set, the head's children render only through
             ' __Render__control2, so a control added above but not rendered there never appears.
             head.SetRenderMethodDelegate(New RenderMethod(AddressOf __Render__control2))
-            result = head
-            Return result
+            Return head
         End Function
 
         ''' <summary>
@@ -256,17 +241,14 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlScriptManager1() As ScriptManager
-            Dim result As ScriptManager
             Dim ctrl As ScriptManager = New ScriptManager()
             ScriptManager1 = ctrl
             ctrl.ID = "ScriptManager1"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlpassptno() As HtmlInputText
-            Dim result As HtmlInputText
             Dim ctrl As HtmlInputText = New HtmlInputText()
             passptno = ctrl
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
@@ -275,26 +257,22 @@ Namespace ASP
             ' passptno's value; the user just cannot type into it.
             CType(ctrl, IAttributeAccessor).SetAttribute("readonly", "readonly")
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:200px")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlpassptname() As HtmlInputText
-            Dim result As HtmlInputText
             Dim ctrl As HtmlInputText = New HtmlInputText()
             passptname = ctrl
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
             ctrl.ID = "passptname"
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:200px")
             CType(ctrl, IAttributeAccessor).SetAttribute("readonly", "readonly")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlpassremarks() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As HtmlTextArea = New HtmlTextArea()
             passremarks = ctrl
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
@@ -305,8 +283,7 @@ Namespace ASP
             ctrl.ID = "passremarks"
             ctrl.Rows = 3
             ctrl.Cols = 20
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         ''' <summary>
@@ -315,86 +292,72 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhdnIRNO() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hdnIRNO = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hdnIRNO"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidDecimalCount() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidDecimalCount = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidDecimalCount"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidpastryallow() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidpastryallow = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidpastryallow"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidrecpdelallow() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidrecpdelallow = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidrecpdelallow"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlHidmcslnum() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             Hidmcslnum = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "Hidmcslnum"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidReason() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidReason = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidReason"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidtransblockflag() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidtransblockflag = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidtransblockflag"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         ''' <summary>
@@ -402,93 +365,78 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlbtnresetcontrols() As HtmlInputButton
-            Dim result As HtmlInputButton
             Dim ctrl As HtmlInputButton = New HtmlInputButton()
             btnresetcontrols = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "button")
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "display:none;")
             ctrl.ID = "btnresetcontrols"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhdnUserShift() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hdnUserShift = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hdnUserShift"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhidUsCode() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hidUsCode = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hidUsCode"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhdnDigitalPrint() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hdnDigitalPrint = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hdnDigitalPrint"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhdnMobileNo() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hdnMobileNo = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hdnMobileNo"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlhdnEmail() As HtmlInputHidden
-            Dim result As HtmlInputHidden
             Dim ctrl As HtmlInputHidden = New HtmlInputHidden()
             hdnEmail = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "hidden")
             ctrl.ID = "hdnEmail"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlRcptTxt() As HtmlInputText
-            Dim result As HtmlInputText
             Dim ctrl As HtmlInputText = New HtmlInputText()
             RcptTxt = ctrl
             ctrl.TemplateControl = Me
             CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
             ctrl.ID = "RcptTxt"
             CType(ctrl, IAttributeAccessor).SetAttribute("readonly", "readonly")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlDateTxt2() As HtmlInputText
-            Dim result As HtmlInputText
             Dim ctrl As HtmlInputText = New HtmlInputText()
             DateTxt2 = ctrl
             ctrl.TemplateControl = Me
@@ -496,13 +444,11 @@ Namespace ASP
             ctrl.ID = "DateTxt2"
             ctrl.MaxLength = 10
             CType(ctrl, IAttributeAccessor).SetAttribute("readonly", "readonly")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlcancelLBL() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim ctrl As HtmlGenericControl = New HtmlGenericControl("label")
             cancelLBL = ctrl
             ctrl.TemplateControl = Me
@@ -512,8 +458,7 @@ Namespace ASP
             ctrl.ID = "cancelLBL"
             Dim parser As IParserAccessor = ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                                Cancelled"))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -528,7 +473,6 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlUpdatePanel4() As UpdatePanel
-            Dim result As UpdatePanel
             Dim ctrl As UpdatePanel = New UpdatePanel()
             UpdatePanel4 = ctrl
             ctrl.TemplateControl = Me
@@ -536,13 +480,11 @@ Namespace ASP
             ' does not exist until then.
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control10))
             ctrl.ID = "UpdatePanel4"
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlDateTxt() As HtmlInputText
-            Dim result As HtmlInputText
             Dim ctrl As HtmlInputText = New HtmlInputText()
             DateTxt = ctrl
             ctrl.TemplateControl = Me
@@ -554,33 +496,27 @@ Namespace ASP
             ' equals the server ID. Being readonly, the field gets its value only from the
             ' calendar popup or script.
             CType(ctrl, IAttributeAccessor).SetAttribute("onclick", "javascript: NewCal('DateTxt', 'ddmmyyyy')")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control11() As ListItem
-            Dim result As ListItem
             Dim item As ListItem = New ListItem()
             item.Value = "C"
             item.Text = "Cash"
-            result = item
-            Return result
+            Return item
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control12() As ListItem
-            Dim result As ListItem
             Dim item As ListItem = New ListItem()
             item.Value = "R"
             item.Text = "Credit"
-            result = item
-            Return result
+            Return item
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlTypeSelect() As HtmlSelect
-            Dim result As HtmlSelect
             Dim ctrl As HtmlSelect = New HtmlSelect()
             TypeSelect = ctrl
             ctrl.TemplateControl = Me
@@ -597,13 +533,11 @@ Namespace ASP
             parser.AddParsedSubObject(creditItem)
             ' The advance ("A") the page script, the advance list and the code-behind's refund path use.
             parser.AddParsedSubObject(New ListItem("Advance", "A"))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlBillTxt() As TextBox
-            Dim result As TextBox
             Dim ctrl As TextBox = New TextBox()
             BillTxt = ctrl
             ctrl.TemplateControl = Me
@@ -615,8 +549,7 @@ Namespace ASP
             CType(ctrl, IAttributeAccessor).SetAttribute("onkeypress", "return NumbersOnly(event);")
             ctrl.CssClass = "Mandatory"
             ctrl.MaxLength = 6
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         ''' <summary>
@@ -626,7 +559,6 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlBillDetailsBtn() As Button
-            Dim result As Button
             Dim ctrl As Button = New Button()
             BillDetailsBtn = ctrl
             ctrl.TemplateControl = Me
@@ -635,13 +567,11 @@ Namespace ASP
             ctrl.Text = "Button"
             ctrl.CssClass = "hide"
             ctrl.UseSubmitBehavior = False
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlLoadIPAdmiss() As Button
-            Dim result As Button
             Dim ctrl As Button = New Button()
             LoadIPAdmiss = ctrl
             ctrl.TemplateControl = Me
@@ -649,8 +579,7 @@ Namespace ASP
             ctrl.ID = "LoadIPAdmiss"
             ctrl.CssClass = "hide"
             ctrl.UseSubmitBehavior = False
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         ''' <summary>
@@ -659,7 +588,6 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlLoadIPAdvance() As Button
-            Dim result As Button
             Dim ctrl As Button = New Button()
             LoadIPAdvance = ctrl
             ctrl.TemplateControl = Me
@@ -667,8 +595,7 @@ Namespace ASP
             ctrl.ID = "LoadIPAdvance"
             ctrl.CssClass = "hide"
             ctrl.UseSubmitBehavior = False
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         ''' <summary>
@@ -676,7 +603,6 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControlSearchLoad() As Button
-            Dim result As Button
             Dim ctrl As Button = New Button()
             SearchLoad = ctrl
             ctrl.TemplateControl = Me
@@ -684,8 +610,7 @@ Namespace ASP
             ctrl.ID = "SearchLoad"
             ctrl.CssClass = "hide"
             ctrl.UseSubmitBehavior = False
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
     End Class

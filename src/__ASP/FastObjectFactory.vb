@@ -14,8 +14,7 @@ Namespace __ASP
         End Sub
 
         Public Shared Function Create_ASP_ip_receiptentry_aspx() As Object
-            Dim page As Object = New ASP.ip_receiptentry_aspx()
-            Return page
+            Return New ASP.ip_receiptentry_aspx()
         End Function
 
     End Class
